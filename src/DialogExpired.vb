@@ -12,14 +12,23 @@ Public Class DialogExpired
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         boolExpired = True
-        FormBrowser.addTab("http://www.vendor-site.example/company/purchase/wheretobuy/default.asp", 0, 0)
+        buyNow()
         Me.Close()
+    End Sub
+
+    Public Sub buyNow()
+        FormBrowser.addTab("http://www.vendor-site.example/company/purchase/wheretobuy/default.asp", 0, 0)
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         boolExpired = True
         ' Only values 1, 2 and 3 open a renewal page. Any other value still sets the flag and
         ' closes the dialog with no tab opened.
+        registerNow()
+        Me.Close()
+    End Sub
+
+    Public Sub registerNow()
         Dim intServer As Byte = getServer()
 
         If intServer = 1 Then
@@ -31,8 +40,6 @@ Public Class DialogExpired
         ElseIf intServer = 3 Then
             FormBrowser.addTab("http://www.partner-site.example/98JHUHST66YHBDLANSN2U/virtual_library/z_renewal.asp?cdkey=" & getCDKey() & "&hashcode=" & getCDHash(), 0, 0)
         End If
-
-        Me.Close()
 
     End Sub
 

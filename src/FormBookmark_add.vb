@@ -322,7 +322,7 @@ TRYAGAIN:
 
   Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
     'open the URL
-    frm.addTab(TextBox1.Text, 0, 0)
+    frm.addTab(IIf(TextBox1.Enabled, TextBox1.Text, lib_url), 0, 0)
 
   End Sub
 

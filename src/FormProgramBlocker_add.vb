@@ -39,7 +39,7 @@ Public Class FormProgramBlocker_add
 
     End Sub
     Private Sub FormProgramBlocker_add_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ComboBox2.SelectedIndex = 0
+        If ComboBox2.SelectedIndex = -1 Then ComboBox2.SelectedIndex = 0
 
     End Sub
 

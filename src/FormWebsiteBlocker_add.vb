@@ -45,7 +45,7 @@ Public Class FormWebsiteBlocker_add
     Private Sub FormWebsiteBlocker_add_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' New entries default to "0 - All".
-        ComboBox2.SelectedIndex = 0
+        If ComboBox2.SelectedIndex = -1 Then ComboBox2.SelectedIndex = 0
 
     End Sub
 

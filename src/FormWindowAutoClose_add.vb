@@ -35,7 +35,7 @@ Public Class FormWindowAutoClose_add
 
     Private Sub FormProgramBlocker_add_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' A new rule starts on group 0, "0 - All".
-        ComboBox2.SelectedIndex = 0
+        If ComboBox2.SelectedIndex = -1 Then ComboBox2.SelectedIndex = 0
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
