@@ -115,6 +115,9 @@ Public Class FormBrowser
             Do Until DialogExpired.boolExpired
                 DialogExpired.ShowDialog(Me)
             Loop
+            ' Mono gives back the windows a modal dialog disabled only when it closes, and
+            ' DialogExpired hides instead.
+            Me.Enabled = True
         End If
     End Sub
 
