@@ -19,7 +19,8 @@ $sudo mariadb -e "CREATE DATABASE IF NOT EXISTS calbenex CHARACTER SET utf8mb4;
 mariadb -h 127.0.0.1 -u calbenex -pcalbenex calbenex < db/schema.sql
 
 export DISPLAY=:99
-if [ ! -e /tmp/.X11-unix/X99 ]; then
+if ! pgrep -x Xvfb >/dev/null; then
+  rm -f /tmp/.X11-unix/X99
   Xvfb :99 -screen 0 1280x800x24 >/dev/null 2>&1 &
   for i in $(seq 50); do [ -e /tmp/.X11-unix/X99 ] && break; sleep 0.1; done
 fi
