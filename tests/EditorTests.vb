@@ -1,0 +1,180 @@
+''' <summary>
+''' Each editor reached from the main window's menus as a user does: a row added through Add and
+''' Save is read back from the database, then edited from its own menu item.
+''' </summary>
+Public Class EditorTests
+
+    <Fact>
+    Sub ABookmarkIsAddedWithTheTabsAddressAndEdited()
+        Ui.Run(Sub()
+                   Dim name = "b" & Stamp()
+                   Dim shown As String = Nothing
+                   Browser.addTab("http://example.org/page", 0, 0)
+                   OnActive(Of FormBookmark_add)(Sub(f)
+                                                     shown = f.TextBox1.Text
+                                                     f.TextBox2.Text = "News"
+                                                     f.TextBox3.Text = name
+                                                     f.Button1.PerformClick()
+                                                 End Sub)
+                   Browser.AddBookmarkMenu.PerformClick()
+                   Assert.Equal("http://example.org/page", shown)
+                   Dim added = Row("SELECT id, bookfolder, bookmark_url, last_user FROM Bookmark WHERE bookmark_name = ?", name)
+                   Assert.Equal({"News", "http://example.org/page", 1}, added.Skip(1))
+
+                   OnActive(Of FormBookmark_add)(Sub(f)
+                                                     shown = f.TextBox2.Text
+                                                     f.TextBox1.Text = "http://example.org/other"
+                                                     f.Button1.PerformClick()
+                                                 End Sub)
+                   Choose(Browser.BookmarksMenu, name)
+                   Assert.Equal("News", shown)
+                   Assert.Equal("http://example.org/other", Row("SELECT bookmark_url FROM Bookmark WHERE id = ?", added(0))(0))
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A virtual-library address shows as the placeholder, is saved as it is, and Open URL opens
+    ''' it rather than the placeholder.
+    ''' </summary>
+    <Fact>
+    Sub AVirtualLibraryBookmarkKeepsItsRealAddress()
+        Ui.Run(Sub()
+                   Dim name = "v" & Stamp()
+                   Dim library = "http://example.org/98JHUHST66YHBDLANSN2U/virtual_library/" & name
+                   Dim shown As String = Nothing
+                   Browser.addTab(library, 0, 0)
+                   OnActive(Of FormBookmark_add)(Sub(f)
+                                                     shown = f.TextBox1.Text & If(f.TextBox1.Enabled, "", " disabled")
+                                                     f.TextBox3.Text = name
+                                                     f.Button3.PerformClick()
+                                                     f.Button1.PerformClick()
+                                                 End Sub)
+                   Browser.AddBookmarkMenu.PerformClick()
+                   Assert.Equal("- VIRTUAL LIBRARY - disabled", shown)
+                   Assert.Equal(library, Browser.TabControl1.SelectedTab.Text)
+                   Assert.Equal(2, Browser.TabControl1.TabPages.Cast(Of TabPage).Count(Function(p) p.Text = library))
+                   Assert.Equal(library, Row("SELECT bookmark_url FROM Bookmark WHERE bookmark_name = ?", name)(0))
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A new user starts in group 3, which gives the Kids and Pre-School libraries only.
+    ''' </summary>
+    <Fact>
+    Sub AUserIsAddedInTheKidsGroupAndEdited()
+        Ui.Run(Sub()
+                   Dim name = "u" & Stamp()
+                   OnActive(Of FormUser_add)(Sub(f)
+                                                 f.TextBox1.Text = name
+                                                 f.TextBox2.Text = "pw"
+                                                 f.Button1.PerformClick()
+                                             End Sub)
+                   Browser.AddUserMenu.PerformClick()
+                   Dim added = Row("SELECT id, password, usergroup, cansurf, umi_par, umi_sec, umi_pri, umi_pre, umi_google, umi_email FROM User WHERE username = ?", name)
+                   Assert.Equal({"pw", 3, "N", "N", "N", "Y", "Y", "N", "N"}, added.Skip(1).Select(Function(v) If(TypeOf v Is String, v, CInt(v))))
+
+                   Dim group = -1
+                   OnActive(Of FormUser_add)(Sub(f)
+                                                 group = f.ComboBox2.SelectedIndex
+                                                 f.ComboBox2.SelectedIndex = 2
+                                                 f.Button1.PerformClick()
+                                             End Sub)
+                   Choose(Browser.UsersMenu, name)
+                   Assert.Equal(3, group)
+                   Dim edited = Row("SELECT usergroup, umi_par, umi_sec, umi_google, umi_email FROM User WHERE id = ?", added(0))
+                   Assert.Equal({2, "N", "Y", "Y", "N"}, edited.Select(Function(v) If(TypeOf v Is String, v, CInt(v))))
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' ADMIN keeps its name and group but may change its password; GENERAL keeps its name, group
+    ''' and password but may change whether it surfs outside the library.
+    ''' </summary>
+    <Fact>
+    Sub TheDefaultAccountsLockTheirFields()
+        Ui.Run(Sub()
+                   Dim locked As New List(Of String)
+                   For Each account In {"ADMIN", "GENERAL"}
+                       OnActive(Of FormUser_add)(Sub(f)
+                                                     locked.Add(f.TextBox1.Enabled & " " & f.TextBox2.Enabled & " " & f.ComboBox2.Enabled & " " & f.CheckBox1.Enabled)
+                                                     f.Button2.PerformClick()
+                                                 End Sub)
+                       Choose(Browser.UsersMenu, account)
+                   Next
+                   Assert.Equal({"False True False False", "False False False True"}, locked)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub AUserWithoutAPasswordIsNotSaved()
+        Ui.Run(Sub()
+                   Dim name = "n" & Stamp()
+                   Dim warned = False
+                   OnActive(Of FormUser_add)(Sub(f)
+                                                 f.TextBox1.Text = name
+                                                 OnActive(Of Form)(Sub(box)
+                                                                       warned = True
+                                                                       box.Close()
+                                                                   End Sub, "Name/Password Required")
+                                                 f.Button1.PerformClick()
+                                                 f.Button2.PerformClick()
+                                             End Sub)
+                   Browser.AddUserMenu.PerformClick()
+                   Assert.True(warned)
+                   Assert.Null(Row("SELECT id FROM User WHERE username = ?", name)(0))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub AWebsiteRuleIsAddedAndEdited()
+        AddAndEdit(Of FormWebsiteBlocker_add)(Browser.WebsiteBlockerMenu, "WebsiteBlocker", "block_url")
+    End Sub
+
+    <Fact>
+    Sub AProgramRuleIsAddedAndEdited()
+        AddAndEdit(Of FormProgramBlocker_add)(Browser.ProgramBlockerMenu, "ProgramBlocker", "block_exe")
+    End Sub
+
+    <Fact>
+    Sub AWindowRuleIsAddedAndEdited()
+        AddAndEdit(Of FormWindowAutoClose_add)(Browser.WindowAutoCloseMenu, "windowAutoClose", "block_window")
+    End Sub
+
+    ''' <summary>
+    ''' The three rule editors share their controls' names: TextBox3 the rule, TextBox1 the reason,
+    ''' ComboBox2 the group and Button1 Save. A rule added for group 2 keeps its group when it is
+    ''' opened again, and its edit is saved.
+    ''' </summary>
+    Private Sub AddAndEdit(Of T As Form)(ByVal menu As ToolStripMenuItem, ByVal table As String, ByVal column As String)
+        Ui.Run(Sub()
+                   Dim rule = "r" & Stamp()
+                   Dim group = -1
+                   OnActive(Of T)(Sub(f)
+                                      group = Combo(f).SelectedIndex
+                                      f.Controls("TextBox3").Text = rule
+                                      f.Controls("TextBox1").Text = "new"
+                                      Combo(f).SelectedIndex = 2
+                                      CType(f.Controls("Button1"), Button).PerformClick()
+                                  End Sub)
+                   menu.DropDownItems(0).PerformClick()
+                   Assert.Equal(0, group)
+                   Dim added = Row("SELECT id, block_reason, usergroup, last_user FROM " & table & " WHERE " & column & " = ?", rule)
+                   Assert.Equal({"new", 2, 1}, added.Skip(1).Select(Function(v) If(TypeOf v Is String, v, CInt(v))))
+
+                   OnActive(Of T)(Sub(f)
+                                      group = Combo(f).SelectedIndex
+                                      f.Controls("TextBox1").Text = "changed"
+                                      CType(f.Controls("Button1"), Button).PerformClick()
+                                  End Sub)
+                   Choose(menu, rule)
+                   Assert.Equal(2, group)
+                   Dim edited = Row("SELECT block_reason, usergroup FROM " & table & " WHERE id = ?", added(0))
+                   Assert.Equal({"changed", 2}, edited.Select(Function(v) If(TypeOf v Is String, v, CInt(v))))
+               End Sub)
+    End Sub
+
+    Private Function Combo(ByVal f As Form) As ComboBox
+        Return f.Controls("ComboBox2")
+    End Function
+
+End Class
