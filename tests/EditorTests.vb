@@ -71,7 +71,7 @@ Public Class EditorTests
                                              End Sub)
                    Browser.AddUserMenu.PerformClick()
                    Dim added = Row("SELECT id, password, usergroup, cansurf, umi_par, umi_sec, umi_pri, umi_pre, umi_google, umi_email FROM User WHERE username = ?", name)
-                   Assert.Equal({"pw", 3, "N", "N", "N", "Y", "Y", "N", "N"}, added.Skip(1).Select(Function(v) If(TypeOf v Is String, v, CInt(v))))
+                   Assert.Equal({"pw", 3, "N", "N", "N", "Y", "Y", "N", "N"}, Plain(added.Skip(1)))
 
                    Dim group = -1
                    OnActive(Of FormUser_add)(Sub(f)
@@ -82,7 +82,7 @@ Public Class EditorTests
                    Choose(Browser.UsersMenu, name)
                    Assert.Equal(3, group)
                    Dim edited = Row("SELECT usergroup, umi_par, umi_sec, umi_google, umi_email FROM User WHERE id = ?", added(0))
-                   Assert.Equal({2, "N", "Y", "Y", "N"}, edited.Select(Function(v) If(TypeOf v Is String, v, CInt(v))))
+                   Assert.Equal({2, "N", "Y", "Y", "N"}, Plain(edited))
                End Sub)
     End Sub
 
@@ -159,7 +159,7 @@ Public Class EditorTests
                    menu.DropDownItems(0).PerformClick()
                    Assert.Equal(0, group)
                    Dim added = Row("SELECT id, block_reason, usergroup, last_user FROM " & table & " WHERE " & column & " = ?", rule)
-                   Assert.Equal({"new", 2, 1}, added.Skip(1).Select(Function(v) If(TypeOf v Is String, v, CInt(v))))
+                   Assert.Equal({"new", 2, 1}, Plain(added.Skip(1)))
 
                    OnActive(Of T)(Sub(f)
                                       group = Combo(f).SelectedIndex
@@ -169,9 +169,16 @@ Public Class EditorTests
                    Choose(menu, rule)
                    Assert.Equal(2, group)
                    Dim edited = Row("SELECT block_reason, usergroup FROM " & table & " WHERE id = ?", added(0))
-                   Assert.Equal({"changed", 2}, edited.Select(Function(v) If(TypeOf v Is String, v, CInt(v))))
+                   Assert.Equal({"changed", 2}, Plain(edited))
                End Sub)
     End Sub
+
+    ''' <summary>
+    ''' A row's values with its numbers as Integer, whatever their column type.
+    ''' </summary>
+    Private Function Plain(ByVal fields As IEnumerable(Of Object)) As IEnumerable(Of Object)
+        Return fields.Select(Function(v) If(TypeOf v Is String, v, CInt(v)))
+    End Function
 
     Private Function Combo(ByVal f As Form) As ComboBox
         Return f.Controls("ComboBox2")
