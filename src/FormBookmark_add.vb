@@ -373,12 +373,12 @@ TRYAGAIN:
     ' The address is hidden only when it contains this marker. The real value goes into lib_url
     ' and the box is disabled, so the disabled state is what tells Save to store lib_url rather
     ' than the placeholder text. This runs on activation, so loaddata must already have filled
-    ' TextBox1.
+    ' TextBox1. Once hidden, the box stays disabled on later activations.
     If TextBox1.Text.IndexOf("98JHUHST66YHBDLANSN2U") >= 0 Then
       TextBox1.Enabled = False
       lib_url = TextBox1.Text
       TextBox1.Text = "- VIRTUAL LIBRARY -"
-    Else
+    ElseIf lib_url = "" Then
       TextBox1.Enabled = True
     End If
 

@@ -249,6 +249,9 @@ Ulang:
             CheckBox1.Enabled = True
         End If
 
+        ' The group is set when the form first comes forward; later activations keep the user's
+        ' choice.
+        If ComboBox2.SelectedIndex <> -1 Then Exit Sub
         If new_rec = 1 Then
             ComboBox2.SelectedIndex = 3
         Else

@@ -33,8 +33,8 @@ Public Class EditorTests
     End Sub
 
     ''' <summary>
-    ''' A virtual-library address shows as the placeholder, is saved as it is, and Open URL opens
-    ''' it rather than the placeholder.
+    ''' A virtual-library address shows as the placeholder, is saved as it is even after the form
+    ''' is activated again, and Open URL opens it rather than the placeholder.
     ''' </summary>
     <Fact>
     Sub AVirtualLibraryBookmarkKeepsItsRealAddress()
@@ -47,6 +47,7 @@ Public Class EditorTests
                                                      shown = f.TextBox1.Text & If(f.TextBox1.Enabled, "", " disabled")
                                                      f.TextBox3.Text = name
                                                      f.Button3.PerformClick()
+                                                     SwitchAwayAndBack(f)
                                                      f.Button1.PerformClick()
                                                  End Sub)
                    Browser.AddBookmarkMenu.PerformClick()
@@ -58,7 +59,8 @@ Public Class EditorTests
     End Sub
 
     ''' <summary>
-    ''' A new user starts in group 3, which gives the Kids and Pre-School libraries only.
+    ''' A new user starts in group 3, which gives the Kids and Pre-School libraries only. A group
+    ''' chosen in the editor stays when the form is activated again.
     ''' </summary>
     <Fact>
     Sub AUserIsAddedInTheKidsGroupAndEdited()
@@ -77,6 +79,7 @@ Public Class EditorTests
                    OnActive(Of FormUser_add)(Sub(f)
                                                  group = f.ComboBox2.SelectedIndex
                                                  f.ComboBox2.SelectedIndex = 2
+                                                 SwitchAwayAndBack(f)
                                                  f.Button1.PerformClick()
                                              End Sub)
                    Choose(Browser.UsersMenu, name)

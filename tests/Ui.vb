@@ -85,6 +85,23 @@ Module Ui
     End Sub
 
     ''' <summary>
+    ''' Moves to another window and back to f, as a user switching windows does, so f is activated
+    ''' again.
+    ''' </summary>
+    Sub SwitchAwayAndBack(ByVal f As Form)
+        Dim back = False
+        Dim activated As EventHandler = Sub() back = True
+        AddHandler f.Activated, activated
+        Dim other As New Form
+        other.Show()
+        WaitFor(Function() Form.ActiveForm Is other)
+        other.Close()
+        f.Activate()
+        WaitFor(Function() back)
+        RemoveHandler f.Activated, activated
+    End Sub
+
+    ''' <summary>
     ''' Opens a menu as a user does, so its list is read, then clicks the last item with this text.
     ''' </summary>
     Sub Choose(ByVal menu As ToolStripMenuItem, ByVal text As String)
