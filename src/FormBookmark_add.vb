@@ -306,11 +306,12 @@ Public Class FormBookmark_add
       End If
     End If
 
-TRYAGAIN:
     Try
       com.ExecuteNonQuery()
     Catch ex As Exception
-      GoTo TRYAGAIN
+      MsgBox(ex.Message, MsgBoxStyle.Critical)
+      com.Parameters.Clear()
+      Exit Sub
     End Try
 
     ' This clears the three values so the next command run through com does not carry them.

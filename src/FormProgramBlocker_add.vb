@@ -18,14 +18,14 @@ Public Class FormProgramBlocker_add
         rid = id
         com.CommandText = "SELECT block_exe, block_reason, usergroup FROM ProgramBlocker WHERE id = " & rid
         Dim readerx As OdbcDataReader
-        ' Retries until the reader opens; the loop exits only on success, so this call waits for
-        ' the database.
+        ' Opens the reader once; an error is shown and the fields are left as they are.
         Do While True
             Try
                 readerx = com.ExecuteReader
                 Exit Do
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
+                Exit Sub
             End Try
         Loop
         If readerx.Read = True Then
@@ -116,13 +116,16 @@ Public Class FormProgramBlocker_add
             End If
         End If
         Dim eb As Exception
-        ' The statement is retried until it succeeds, and the dialog closes only after that.
+        ' The statement runs once; an error is shown and the dialog stays open.
         Do While True
             Try
                 com.ExecuteNonQuery()
 
                 Exit Do
             Catch eb
+                MsgBox(eb.Message, MsgBoxStyle.Critical)
+                com.Parameters.Clear()
+                Exit Sub
             End Try
         Loop
         Me.Close()

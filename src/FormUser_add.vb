@@ -10,11 +10,11 @@ Public Class FormUser_add
         rid = id
         com.CommandText = "SELECT username, password, usergroup, cansurf, umi_par, umi_sec, umi_pri, umi_pre, umi_google, umi_email FROM User WHERE id = " & rid
         Dim dr As OdbcDataReader
-Ulang:
         Try
             dr = com.ExecuteReader
         Catch ex As Exception
-            GoTo Ulang
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
         End Try
 
         If dr.Read Then
@@ -128,11 +128,12 @@ Ulang:
 
         bindaccount()
         While True
-Ulang:
             Try
                 com.ExecuteNonQuery()
             Catch ex As Exception
-                GoTo Ulang
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
+                com.Parameters.Clear()
+                Exit Sub
             End Try
 
             Exit While

@@ -20,12 +20,13 @@ Public Class FormWebsiteBlocker_add
 
         Dim myReader As OdbcDataReader
 
-        ' Repeats the query until it runs without an exception; only success leaves the loop.
+        ' Runs the query once; an error is shown and the fields are left as they are.
         Do
             Try
                 myReader = com.ExecuteReader
             Catch ex As Exception
-                Continue Do
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
+                Exit Sub
             End Try
             Exit Do
         Loop
@@ -129,12 +130,14 @@ Public Class FormWebsiteBlocker_add
         com.Parameters.AddWithValue("block_url", TextBox3.Text.Trim)
         com.Parameters.AddWithValue("block_reason", TextBox1.Text.Trim)
 
-        ' Repeats the save until it runs without an exception; only success leaves the loop.
+        ' Runs the save once; an error is shown and the form stays open.
         Do
             Try
                 com.ExecuteNonQuery()
             Catch ex As Exception
-                Continue Do
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
+                com.Parameters.Clear()
+                Exit Sub
             End Try
             Exit Do
         Loop

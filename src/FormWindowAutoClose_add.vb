@@ -10,12 +10,13 @@ Public Class FormWindowAutoClose_add
 
         com.CommandText = "SELECT block_window, block_reason, usergroup FROM windowAutoClose WHERE id = " & rid
         Dim reader As Odbc.OdbcDataReader
-        ' Repeats the query until it runs without an exception; only success leaves the loop.
+        ' Runs the query once; an error is shown and the fields are left as they are.
         While True
             Try
                 reader = com.ExecuteReader()
             Catch ex As Exception
-                Continue While
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
+                Exit Sub
             End Try
             Exit While
         End While
@@ -125,12 +126,14 @@ Public Class FormWindowAutoClose_add
         com.Parameters.AddWithValue("@block_window", TextBox3.Text.Trim)
         com.Parameters.AddWithValue("@block_reason", TextBox1.Text.Trim)
 
-        ' The save is repeated until it runs without an exception.
+        ' The save runs once; an error is shown and the form stays open.
         While True
             Try
                 com.ExecuteNonQuery()
             Catch ex As Exception
-                Continue While
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
+                com.Parameters.Clear()
+                Exit Sub
             End Try
             Exit While
         End While

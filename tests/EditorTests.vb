@@ -128,6 +128,49 @@ Public Class EditorTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' With the database connection lost, each editor's save and load tell the user and return
+    ''' instead of retrying for ever, and the editor stays open with what was typed.
+    ''' </summary>
+    <Fact>
+    Sub EachEditorSaysSoWhenTheDatabaseIsLost()
+        Ui.Run(Sub()
+                   Dim said = 0
+                   Dim open As New List(Of Boolean)
+                   com.Connection.Close()
+                   Try
+                       For Each item In {Browser.AddBookmarkMenu, Browser.AddUserMenu, Browser.AddWebsiteBlockerMenu, Browser.AddProgramBlockerMenu, Browser.AddWindowAutoCloseMenu}
+                           OnActive(Of Form)(Sub(f)
+                                                 For Each box In {"TextBox1", "TextBox2", "TextBox3"}
+                                                     For Each c In f.Controls.Find(box, True)
+                                                         c.Text = "x"
+                                                     Next
+                                                 Next
+                                                 OnActive(Of Form)(Sub(box)
+                                                                       said += 1
+                                                                       box.Close()
+                                                                   End Sub, "CalbeNex")
+                                                 CType(f.Controls.Find("Button1", True)(0), Button).PerformClick()
+                                                 open.Add(f.Visible)
+                                                 f.Close()
+                                             End Sub)
+                           item.PerformClick()
+                       Next
+                       For Each editor As Object In {New FormUser_add, New FormWebsiteBlocker_add, New FormProgramBlocker_add, New FormWindowAutoClose_add}
+                           OnActive(Of Form)(Sub(box)
+                                                 said += 1
+                                                 box.Close()
+                                             End Sub, "CalbeNex")
+                           editor.loaddata(1)
+                       Next
+                   Finally
+                       com.Connection.Open()
+                   End Try
+                   Assert.Equal({True, True, True, True, True}, open)
+                   Assert.Equal(9, said)
+               End Sub)
+    End Sub
+
     <Fact>
     Sub AWebsiteRuleIsAddedAndEdited()
         AddAndEdit(Of FormWebsiteBlocker_add)(Browser.WebsiteBlockerMenu, "WebsiteBlocker", "block_url")

@@ -51,8 +51,8 @@ Module Ui
     End Property
 
     ''' <summary>
-    ''' Once a form of type T (with this title, if given) is shown and active, acts on it as a user
-    ''' would. A form that the window manager leaves without focus, as it does one shown again, is
+    ''' Once a form of type T (with this title, if given) other than the main window is shown and
+    ''' active, acts on it as a user would. A form that the window manager leaves without focus, as it does one shown again, is
     ''' acted on after a second. The timer ticks inside the modal loop that shows the form.
     ''' </summary>
     Sub OnActive(Of T As Form)(ByVal act As Action(Of T), Optional ByVal title As String = Nothing)
@@ -60,7 +60,7 @@ Module Ui
         Dim ticks = 0
         AddHandler timer.Tick, Sub()
                                    For Each f In Application.OpenForms.OfType(Of T).ToList
-                                       If f.Visible AndAlso (title Is Nothing OrElse f.Text = title) Then
+                                       If f IsNot Browser AndAlso f.Visible AndAlso (title Is Nothing OrElse f.Text = title) Then
                                            ticks += 1
                                            If Form.ActiveForm Is f OrElse ticks > 10 Then
                                                timer.Stop()
