@@ -58,16 +58,16 @@ Public Class FormProgramBlocker_add
                     MsgBox("Please provide Application Name!", MsgBoxStyle.Exclamation, "Application Name Required")
                     Exit Sub
                 End If
-                ' Single quotes are doubled so that "it's.exe" stays one literal. Trim runs
-                ' afterwards, and Now() is evaluated by the database.
-                com.CommandText = "INSERT INTO ProgramBlocker(block_exe, block_reason, usergroup, last_modified, last_user) VALUES('" & Me.TextBox3.Text.Replace("'", "''").Trim & "','" & Me.TextBox1.Text.Replace("'", "''").Trim & "'," & ComboBox2.SelectedIndex & ",Now()," & uid & ")"
+                ' The name and reason are parameters, added below; Now() is evaluated by the
+                ' database.
+                com.CommandText = "INSERT INTO ProgramBlocker(block_exe, block_reason, usergroup, last_modified, last_user) VALUES(?,?," & ComboBox2.SelectedIndex & ",Now()," & uid & ")"
 
             Else
                 If Me.TextBox3.Text = "" Then
                     MsgBox("Please provide Application Name!", MsgBoxStyle.Exclamation, "Application Name Required")
                     Exit Sub
                 End If
-                com.CommandText = "UPDATE ProgramBlocker SET block_exe='" & Me.TextBox3.Text.Replace("'", "''").Trim & "', block_reason='" & Me.TextBox1.Text.Replace("'", "''").Trim & "', usergroup=" & ComboBox2.SelectedIndex & ", last_modified=Now(), last_user=" & uid & " WHERE id = " & rid
+                com.CommandText = "UPDATE ProgramBlocker SET block_exe=?, block_reason=?, usergroup=" & ComboBox2.SelectedIndex & ", last_modified=Now(), last_user=" & uid & " WHERE id = " & rid
             End If
         ElseIf language = 1 Then
             If new_rec Then
@@ -75,14 +75,14 @@ Public Class FormProgramBlocker_add
                     MsgBox("!الرجاء قم بادخال أسم التطبيق", MsgBoxStyle.Exclamation, "أسم التطبيق مطلوب")
                     Exit Sub
                 End If
-                com.CommandText = "INSERT INTO ProgramBlocker(block_exe, block_reason, usergroup, last_modified, last_user) VALUES('" & Me.TextBox3.Text.Replace("'", "''").Trim & "','" & Me.TextBox1.Text.Replace("'", "''").Trim & "'," & ComboBox2.SelectedIndex & ",Now()," & uid & ")"
+                com.CommandText = "INSERT INTO ProgramBlocker(block_exe, block_reason, usergroup, last_modified, last_user) VALUES(?,?," & ComboBox2.SelectedIndex & ",Now()," & uid & ")"
 
             Else
                 If Me.TextBox3.Text = "" Then
                     MsgBox("!الرجاء قم بادخال أسم التطبيق", MsgBoxStyle.Exclamation, "أسم التطبيق مطلوب")
                     Exit Sub
                 End If
-                com.CommandText = "UPDATE ProgramBlocker SET block_exe='" & Me.TextBox3.Text.Replace("'", "''").Trim & "', block_reason='" & Me.TextBox1.Text.Replace("'", "''").Trim & "', usergroup=" & ComboBox2.SelectedIndex & ", last_modified=Now(), last_user=" & uid & " WHERE id = " & rid
+                com.CommandText = "UPDATE ProgramBlocker SET block_exe=?, block_reason=?, usergroup=" & ComboBox2.SelectedIndex & ", last_modified=Now(), last_user=" & uid & " WHERE id = " & rid
             End If
         ElseIf language = 2 Then
             If new_rec Then
@@ -90,14 +90,14 @@ Public Class FormProgramBlocker_add
                     MsgBox("请提供应用程序名称!", MsgBoxStyle.Exclamation, "程序名称")
                     Exit Sub
                 End If
-                com.CommandText = "INSERT INTO ProgramBlocker(block_exe, block_reason, usergroup, last_modified, last_user) VALUES('" & Me.TextBox3.Text.Replace("'", "''").Trim & "','" & Me.TextBox1.Text.Replace("'", "''").Trim & "'," & ComboBox2.SelectedIndex & ",Now()," & uid & ")"
+                com.CommandText = "INSERT INTO ProgramBlocker(block_exe, block_reason, usergroup, last_modified, last_user) VALUES(?,?," & ComboBox2.SelectedIndex & ",Now()," & uid & ")"
 
             Else
                 If Me.TextBox3.Text = "" Then
                     MsgBox("请提供应用程序名称!", MsgBoxStyle.Exclamation, "程序名称")
                     Exit Sub
                 End If
-                com.CommandText = "UPDATE ProgramBlocker SET block_exe='" & Me.TextBox3.Text.Replace("'", "''").Trim & "', block_reason='" & Me.TextBox1.Text.Replace("'", "''").Trim & "', usergroup=" & ComboBox2.SelectedIndex & ", last_modified=Now(), last_user=" & uid & " WHERE id = " & rid
+                com.CommandText = "UPDATE ProgramBlocker SET block_exe=?, block_reason=?, usergroup=" & ComboBox2.SelectedIndex & ", last_modified=Now(), last_user=" & uid & " WHERE id = " & rid
             End If
         ElseIf language = 3 Then
             If new_rec Then
@@ -105,17 +105,21 @@ Public Class FormProgramBlocker_add
                     MsgBox("Sila Sediakn Name Aplikasi!", MsgBoxStyle.Exclamation, "Nama Aplikasi diperlukan")
                     Exit Sub
                 End If
-                com.CommandText = "INSERT INTO ProgramBlocker(block_exe, block_reason, usergroup, last_modified, last_user) VALUES('" & Me.TextBox3.Text.Replace("'", "''").Trim & "','" & Me.TextBox1.Text.Replace("'", "''").Trim & "'," & ComboBox2.SelectedIndex & ",Now()," & uid & ")"
+                com.CommandText = "INSERT INTO ProgramBlocker(block_exe, block_reason, usergroup, last_modified, last_user) VALUES(?,?," & ComboBox2.SelectedIndex & ",Now()," & uid & ")"
 
             Else
                 If Me.TextBox3.Text = "" Then
                     MsgBox("Sila Sediakn Name Aplikasi!", MsgBoxStyle.Exclamation, "Nama Aplikasi diperlukan")
                     Exit Sub
                 End If
-                com.CommandText = "UPDATE ProgramBlocker SET block_exe='" & Me.TextBox3.Text.Replace("'", "''").Trim & "', block_reason='" & Me.TextBox1.Text.Replace("'", "''").Trim & "', usergroup=" & ComboBox2.SelectedIndex & ", last_modified=Now(), last_user=" & uid & " WHERE id = " & rid
+                com.CommandText = "UPDATE ProgramBlocker SET block_exe=?, block_reason=?, usergroup=" & ComboBox2.SelectedIndex & ", last_modified=Now(), last_user=" & uid & " WHERE id = " & rid
             End If
         End If
         Dim eb As Exception
+        ' ODBC binds the ? markers by position: block_exe, then block_reason.
+        com.Parameters.Clear()
+        com.Parameters.AddWithValue("block_exe", Me.TextBox3.Text.Trim)
+        com.Parameters.AddWithValue("block_reason", Me.TextBox1.Text.Trim)
         ' The statement runs once; an error is shown and the dialog stays open.
         Do While True
             Try
@@ -128,6 +132,7 @@ Public Class FormProgramBlocker_add
                 Exit Sub
             End Try
         Loop
+        com.Parameters.Clear()
         Me.Close()
 
     End Sub

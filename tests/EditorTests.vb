@@ -189,7 +189,7 @@ Public Class EditorTests
     ''' <summary>
     ''' The three rule editors share their controls' names: TextBox3 the rule, TextBox1 the reason,
     ''' ComboBox2 the group and Button1 Save. A rule added for group 2 keeps its group when it is
-    ''' opened again, and its edit is saved.
+    ''' opened again, and its edit is saved. A reason with backslashes is kept as typed.
     ''' </summary>
     Private Sub AddAndEdit(Of T As Form)(ByVal menu As ToolStripMenuItem, ByVal table As String, ByVal column As String)
         Ui.Run(Sub()
@@ -198,14 +198,14 @@ Public Class EditorTests
                    OnActive(Of T)(Sub(f)
                                       group = Combo(f).SelectedIndex
                                       f.Controls("TextBox3").Text = rule
-                                      f.Controls("TextBox1").Text = "new"
+                                      f.Controls("TextBox1").Text = "C:\new\tools"
                                       Combo(f).SelectedIndex = 2
                                       CType(f.Controls("Button1"), Button).PerformClick()
                                   End Sub)
                    menu.DropDownItems(0).PerformClick()
                    Assert.Equal(0, group)
                    Dim added = Row("SELECT id, block_reason, usergroup, last_user FROM " & table & " WHERE " & column & " = ?", rule)
-                   Assert.Equal({"new", 2, 1}, Plain(added.Skip(1)))
+                   Assert.Equal({"C:\new\tools", 2, 1}, Plain(added.Skip(1)))
 
                    OnActive(Of T)(Sub(f)
                                       group = Combo(f).SelectedIndex
