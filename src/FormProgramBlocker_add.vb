@@ -54,7 +54,7 @@ Public Class FormProgramBlocker_add
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If language = 0 Then
             If new_rec Then
-                If Me.TextBox3.Text = "" Then
+                If Me.TextBox3.Text.Trim = "" Then
                     MsgBox("Please provide Application Name!", MsgBoxStyle.Exclamation, "Application Name Required")
                     Exit Sub
                 End If
@@ -63,7 +63,7 @@ Public Class FormProgramBlocker_add
                 com.CommandText = "INSERT INTO ProgramBlocker(block_exe, block_reason, usergroup, last_modified, last_user) VALUES(?,?," & ComboBox2.SelectedIndex & ",Now()," & uid & ")"
 
             Else
-                If Me.TextBox3.Text = "" Then
+                If Me.TextBox3.Text.Trim = "" Then
                     MsgBox("Please provide Application Name!", MsgBoxStyle.Exclamation, "Application Name Required")
                     Exit Sub
                 End If
@@ -71,14 +71,14 @@ Public Class FormProgramBlocker_add
             End If
         ElseIf language = 1 Then
             If new_rec Then
-                If Me.TextBox3.Text = "" Then
+                If Me.TextBox3.Text.Trim = "" Then
                     MsgBox("!الرجاء قم بادخال أسم التطبيق", MsgBoxStyle.Exclamation, "أسم التطبيق مطلوب")
                     Exit Sub
                 End If
                 com.CommandText = "INSERT INTO ProgramBlocker(block_exe, block_reason, usergroup, last_modified, last_user) VALUES(?,?," & ComboBox2.SelectedIndex & ",Now()," & uid & ")"
 
             Else
-                If Me.TextBox3.Text = "" Then
+                If Me.TextBox3.Text.Trim = "" Then
                     MsgBox("!الرجاء قم بادخال أسم التطبيق", MsgBoxStyle.Exclamation, "أسم التطبيق مطلوب")
                     Exit Sub
                 End If
@@ -86,14 +86,14 @@ Public Class FormProgramBlocker_add
             End If
         ElseIf language = 2 Then
             If new_rec Then
-                If Me.TextBox3.Text = "" Then
+                If Me.TextBox3.Text.Trim = "" Then
                     MsgBox("请提供应用程序名称!", MsgBoxStyle.Exclamation, "程序名称")
                     Exit Sub
                 End If
                 com.CommandText = "INSERT INTO ProgramBlocker(block_exe, block_reason, usergroup, last_modified, last_user) VALUES(?,?," & ComboBox2.SelectedIndex & ",Now()," & uid & ")"
 
             Else
-                If Me.TextBox3.Text = "" Then
+                If Me.TextBox3.Text.Trim = "" Then
                     MsgBox("请提供应用程序名称!", MsgBoxStyle.Exclamation, "程序名称")
                     Exit Sub
                 End If
@@ -101,14 +101,14 @@ Public Class FormProgramBlocker_add
             End If
         ElseIf language = 3 Then
             If new_rec Then
-                If Me.TextBox3.Text = "" Then
+                If Me.TextBox3.Text.Trim = "" Then
                     MsgBox("Sila Sediakn Name Aplikasi!", MsgBoxStyle.Exclamation, "Nama Aplikasi diperlukan")
                     Exit Sub
                 End If
                 com.CommandText = "INSERT INTO ProgramBlocker(block_exe, block_reason, usergroup, last_modified, last_user) VALUES(?,?," & ComboBox2.SelectedIndex & ",Now()," & uid & ")"
 
             Else
-                If Me.TextBox3.Text = "" Then
+                If Me.TextBox3.Text.Trim = "" Then
                     MsgBox("Sila Sediakn Name Aplikasi!", MsgBoxStyle.Exclamation, "Nama Aplikasi diperlukan")
                     Exit Sub
                 End If

@@ -57,7 +57,7 @@ Public Class FormWebsiteBlocker_add
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If language = Mylang.Eng Then
             If new_rec Then
-                If TextBox3.Text = "" Then
+                If TextBox3.Text.Trim = "" Then
                     MsgBox("Pleas URL Name to be Blocked!", MsgBoxStyle.Exclamation, "Block URL Name Required")
                     Exit Sub
                 End If
@@ -67,7 +67,7 @@ Public Class FormWebsiteBlocker_add
                 ' "2 - Teens" saves 2.
                 com.CommandText = "INSERT INTO WebsiteBlocker(block_url, block_reason, usergroup, last_modified, last_user) VALUES(?,?," & ComboBox2.SelectedIndex & ",now()," & uid & ")"
             Else
-                If TextBox3.Text = "" Then
+                If TextBox3.Text.Trim = "" Then
                     MsgBox("Pleas URL Name to be Blocked!", MsgBoxStyle.Exclamation, "Block URL Name Required")
                     Exit Sub
                 End If
@@ -76,14 +76,14 @@ Public Class FormWebsiteBlocker_add
             End If
         ElseIf language = Mylang.Malay Then
             If new_rec Then
-                If TextBox3.Text = "" Then
+                If TextBox3.Text.Trim = "" Then
                     MsgBox("!الرجاء قم بادخال موقع الويب الالكتروني لكي يتم حظره", MsgBoxStyle.Exclamation, "أسم موقع الويب الالكتروني مطلوب")
                     Exit Sub
                 End If
 
                 com.CommandText = "INSERT INTO WebsiteBlocker(block_url, block_reason, usergroup, last_modified, last_user) VALUES(?,?," & ComboBox2.SelectedIndex & ",now()," & uid & ")"
             Else
-                If TextBox3.Text = "" Then
+                If TextBox3.Text.Trim = "" Then
                     MsgBox("!الرجاء قم بادخال موقع الويب الالكتروني لكي يتم حظره", MsgBoxStyle.Exclamation, "أسم موقع الويب الالكتروني مطلوب")
                     Exit Sub
                 End If
@@ -92,14 +92,14 @@ Public Class FormWebsiteBlocker_add
             End If
         ElseIf language = Mylang.Chinese Then
             If new_rec Then
-                If TextBox3.Text = "" Then
+                If TextBox3.Text.Trim = "" Then
                     MsgBox("请提供部分阻挡网站网址!", MsgBoxStyle.Exclamation, "网站网址")
                     Exit Sub
                 End If
 
                 com.CommandText = "INSERT INTO WebsiteBlocker(block_url, block_reason, usergroup, last_modified, last_user) VALUES(?,?," & ComboBox2.SelectedIndex & ",now()," & uid & ")"
             Else
-                If TextBox3.Text = "" Then
+                If TextBox3.Text.Trim = "" Then
                     MsgBox("请提供部分阻挡网站网址!", MsgBoxStyle.Exclamation, "网站网址")
                     Exit Sub
                 End If
@@ -108,14 +108,14 @@ Public Class FormWebsiteBlocker_add
             End If
         ElseIf language = Mylang.Tamil Then
             If new_rec Then
-                If TextBox3.Text = "" Then
+                If TextBox3.Text.Trim = "" Then
                     MsgBox("Sila Sediakan Sebahagian Nama URL!", MsgBoxStyle.Exclamation, "Nama URL diperlukan")
                     Exit Sub
                 End If
 
                 com.CommandText = "INSERT INTO WebsiteBlocker(block_url, block_reason, usergroup, last_modified, last_user) VALUES(?,?," & ComboBox2.SelectedIndex & ",now()," & uid & ")"
             Else
-                If TextBox3.Text = "" Then
+                If TextBox3.Text.Trim = "" Then
                     MsgBox("Sila Sediakan Sebahagian Nama URL!", MsgBoxStyle.Exclamation, "Nama URL diperlukan")
                     Exit Sub
                 End If

@@ -49,7 +49,7 @@ Public Class FormWindowAutoClose_add
         If language = 0 Then
             ' A nonzero new_rec inserts a new row; zero updates the row loaded by loaddata.
             If new_rec Then
-                If TextBox3.Text = "" Then
+                If TextBox3.Text.Trim = "" Then
                     MsgBox("Pleas Window Application Name to be Blocked!", vbOKOnly + vbExclamation, "Window Application Required")
                     Exit Sub
                 End If
@@ -58,7 +58,7 @@ Public Class FormWindowAutoClose_add
                 ' database's clock.
                 com.CommandText = "INSERT INTO windowAutoClose(block_window, block_reason, usergroup, last_modified, last_user) VALUES(?,?," & ComboBox2.SelectedIndex & ",Now()," & uid & ")"
             Else
-                If TextBox3.Text = "" Then
+                If TextBox3.Text.Trim = "" Then
                     MsgBox("Pleas Window Application Name to be Blocked!", vbOKOnly + vbExclamation, "Window Application Required")
                     Exit Sub
                 End If
@@ -69,14 +69,14 @@ Public Class FormWindowAutoClose_add
             End If
         ElseIf language = 1 Then
             If new_rec Then
-                If TextBox3.Text = "" Then
+                If TextBox3.Text.Trim = "" Then
                     MsgBox("!الرجاء قم بادخال أسم اطار التطبيق لكي يتم حظره", vbOKOnly + vbExclamation, "أسم اطار التطبيق مطلوب")
                     Exit Sub
                 End If
 
                 com.CommandText = "INSERT INTO windowAutoClose(block_window, block_reason, usergroup, last_modified, last_user) VALUES(?,?," & ComboBox2.SelectedIndex & ",Now()," & uid & ")"
             Else
-                If TextBox3.Text = "" Then
+                If TextBox3.Text.Trim = "" Then
                     MsgBox("!الرجاء قم بادخال أسم اطار التطبيق لكي يتم حظره", vbOKOnly + vbExclamation, "أسم اطار التطبيق مطلوب")
                     Exit Sub
                 End If
@@ -86,14 +86,14 @@ Public Class FormWindowAutoClose_add
             End If
         ElseIf language = 2 Then
             If new_rec Then
-                If TextBox3.Text = "" Then
+                If TextBox3.Text.Trim = "" Then
                     MsgBox("请提供阻挡视窗应用程序名称!", vbOKOnly + vbExclamation, "视窗应用程序名称")
                     Exit Sub
                 End If
 
                 com.CommandText = "INSERT INTO windowAutoClose(block_window, block_reason, usergroup, last_modified, last_user) VALUES(?,?," & ComboBox2.SelectedIndex & ",Now()," & uid & ")"
             Else
-                If TextBox3.Text = "" Then
+                If TextBox3.Text.Trim = "" Then
                     MsgBox("请提供阻挡视窗应用程序名称!", vbOKOnly + vbExclamation, "视窗应用程序名称")
                     Exit Sub
                 End If
@@ -103,14 +103,14 @@ Public Class FormWindowAutoClose_add
             End If
         ElseIf language = 3 Then
             If new_rec Then
-                If TextBox3.Text = "" Then
+                If TextBox3.Text.Trim = "" Then
                     MsgBox("Sila Sediakan Nama Aplikasi Window Yang Akan Disekat!", vbOKOnly + vbExclamation, "Nama Aplikasi Window diperlukan")
                     Exit Sub
                 End If
 
                 com.CommandText = "INSERT INTO windowAutoClose(block_window, block_reason, usergroup, last_modified, last_user) VALUES(?,?," & ComboBox2.SelectedIndex & ",Now()," & uid & ")"
             Else
-                If TextBox3.Text = "" Then
+                If TextBox3.Text.Trim = "" Then
                     MsgBox("Sila Sediakan Nama Aplikasi Window Yang Akan Disekat!", vbOKOnly + vbExclamation, "Nama Aplikasi Window diperlukan")
                     Exit Sub
                 End If
