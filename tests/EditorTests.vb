@@ -136,6 +136,10 @@ Public Class EditorTests
     Sub EachEditorSaysSoWhenTheDatabaseIsLost()
         Ui.Run(Sub()
                    Dim said = 0
+                   Dim answer As Action(Of Form) = Sub(box)
+                                                        said += 1
+                                                        box.Close()
+                                                    End Sub
                    Dim open As New List(Of Boolean)
                    com.Connection.Close()
                    Try
@@ -146,10 +150,7 @@ Public Class EditorTests
                                                          c.Text = "x"
                                                      Next
                                                  Next
-                                                 OnActive(Of Form)(Sub(box)
-                                                                       said += 1
-                                                                       box.Close()
-                                                                   End Sub, "CalbeNex")
+                                                 OnActive(answer, "CalbeNex")
                                                  CType(f.Controls.Find("Button1", True)(0), Button).PerformClick()
                                                  open.Add(f.Visible)
                                                  f.Close()
@@ -157,10 +158,7 @@ Public Class EditorTests
                            item.PerformClick()
                        Next
                        For Each editor As Object In {New FormUser_add, New FormWebsiteBlocker_add, New FormProgramBlocker_add, New FormWindowAutoClose_add}
-                           OnActive(Of Form)(Sub(box)
-                                                 said += 1
-                                                 box.Close()
-                                             End Sub, "CalbeNex")
+                           OnActive(answer, "CalbeNex")
                            editor.loaddata(1)
                        Next
                    Finally
