@@ -21,9 +21,9 @@ Module Common
     ''' </summary>
     Public Enum Mylang
         Eng
-        Malay
+        Arabic
         Chinese
-        Tamil
+        Malay
     End Enum
 
     ''' <summary>

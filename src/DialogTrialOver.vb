@@ -1,24 +1,24 @@
 ''' <summary>
-''' Load reads dis, so getDis must be called before the first show.
+''' Load reads daysLeft, so setDaysLeft must be called before the first show.
 ''' </summary>
 Public Class DialogTrialOver
 
-    Dim dis As Integer = 0
+    Dim daysLeft As Integer = 0
 
     Private Sub DialogTrialOver_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         If language = 0 Then
-            ' For example, dis = 5 gives "The trial will over in 5 days!".
-            Me.Label1.Text = "The trial will over in " & dis & " days!"
+            ' For example, daysLeft = 5 gives "The trial will over in 5 days!".
+            Me.Label1.Text = "The trial will over in " & daysLeft & " days!"
             ' 1 marks the dialog as shown. Every button later sets 2.
             trialToClose = 1
         ElseIf language = 1 Then
-            Me.Label1.Text = "المدة التجريبية للمتصفح سوف تنتهي خلال" & dis & " يوما"
+            Me.Label1.Text = "المدة التجريبية للمتصفح سوف تنتهي خلال" & daysLeft & " يوما"
         ElseIf language = 2 Then
-            Me.Label1.Text = "试用版本将会在" & dis & " 天后中止!"
+            Me.Label1.Text = "试用版本将会在" & daysLeft & " 天后中止!"
             trialToClose = 1
         ElseIf language = 3 Then
-            Me.Label1.Text = "Percubaan CalbeNex akan berakhir dalam masa " & dis & " hari!"
+            Me.Label1.Text = "Percubaan CalbeNex akan berakhir dalam masa " & daysLeft & " hari!"
             trialToClose = 1
         End If
 
@@ -27,8 +27,8 @@ Public Class DialogTrialOver
     ''' <summary>
     ''' Only stores the value. The label is not refreshed once the form has loaded.
     ''' </summary>
-    Public Sub getDis(ByVal distance As Integer)
-        dis = distance
+    Public Sub setDaysLeft(ByVal days As Integer)
+        daysLeft = days
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

@@ -24,8 +24,8 @@ Public Class FormBrowser
     ''' already back stays as it is.
     ''' </summary>
     Public Sub dockTab(ByVal tag As TabPage, ByVal form As FormUndock, ByVal mode As Integer)
-        tag.Controls.Add(form.x)
-        form.x.Dock = DockStyle.Fill
+        tag.Controls.Add(form.browser)
+        form.browser.Dock = DockStyle.Fill
     End Sub
 
     ''' <summary>
@@ -37,7 +37,7 @@ Public Class FormBrowser
         If page Is Nothing Then Exit Sub
         If page.Controls.Count > 0 Then
             Dim window As New FormUndock
-            window.x = page.Controls(0)
+            window.browser = page.Controls(0)
             window.frm = Me
             page.Tag = window
             window.Show()
@@ -107,7 +107,7 @@ Public Class FormBrowser
         Dim daysLeft As Integer = 30 - (Today - Date.ParseExact(My.Settings.FirstRun, "yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture)).Days
         If daysLeft > 0 Then
             Dim trial As New DialogTrialOver
-            trial.getDis(daysLeft)
+            trial.setDaysLeft(daysLeft)
             trial.ShowDialog(Me)
             If trialTobuy Then DialogExpired.buyNow()
             If trialTonew Then DialogExpired.registerNow()

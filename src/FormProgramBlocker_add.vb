@@ -17,25 +17,25 @@ Public Class FormProgramBlocker_add
     Sub loaddata(ByVal id As Long)
         rid = id
         com.CommandText = "SELECT block_exe, block_reason, usergroup FROM ProgramBlocker WHERE id = " & rid
-        Dim readerx As OdbcDataReader
+        Dim reader As OdbcDataReader
         ' Opens the reader once; an error is shown and the fields are left as they are.
         Do While True
             Try
-                readerx = com.ExecuteReader
+                reader = com.ExecuteReader
                 Exit Do
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical)
                 Exit Sub
             End Try
         Loop
-        If readerx.Read = True Then
-            TextBox3.Text = readerx.GetString(0)
-            TextBox1.Text = readerx.GetString(1)
+        If reader.Read = True Then
+            TextBox3.Text = reader.GetString(0)
+            TextBox1.Text = reader.GetString(1)
             ' The stored usergroup is used directly as the list index, so the designer's item
             ' order must match the stored numbers: "3 - Kids" is index 3 and is saved as 3.
-            ComboBox2.SelectedIndex = readerx.GetInt16(2)
+            ComboBox2.SelectedIndex = reader.GetInt16(2)
         End If
-        readerx.Close()
+        reader.Close()
 
     End Sub
     Private Sub FormProgramBlocker_add_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -115,7 +115,6 @@ Public Class FormProgramBlocker_add
                 com.CommandText = "UPDATE ProgramBlocker SET block_exe=?, block_reason=?, usergroup=" & ComboBox2.SelectedIndex & ", last_modified=Now(), last_user=" & uid & " WHERE id = " & rid
             End If
         End If
-        Dim eb As Exception
         ' ODBC binds the ? markers by position: block_exe, then block_reason.
         com.Parameters.Clear()
         com.Parameters.AddWithValue("block_exe", Me.TextBox3.Text.Trim)
@@ -126,8 +125,8 @@ Public Class FormProgramBlocker_add
                 com.ExecuteNonQuery()
 
                 Exit Do
-            Catch eb
-                MsgBox(eb.Message, MsgBoxStyle.Critical)
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
                 com.Parameters.Clear()
                 Exit Sub
             End Try

@@ -1,5 +1,5 @@
 Public Class FormUndock
-    Public x As JMWebBrowser
+    Public browser As JMWebBrowser
     Public frm As FormBrowser
 
     ''' <summary>
@@ -7,21 +7,21 @@ Public Class FormUndock
     ''' </summary>
     Private Sub FormUndock_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Timer1.Enabled = False
-        frm.dockTab(x.Tag, Me, 1)
+        frm.dockTab(browser.Tag, Me, 1)
     End Sub
 
     Private Sub FormUndock_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        Panel1.Controls.Add(x)
-        x.Dock = DockStyle.Fill
+        Panel1.Controls.Add(browser)
+        browser.Dock = DockStyle.Fill
     End Sub
 
     ''' <summary>
     ''' Close below still raises FormClosing, which calls dockTab again with 1.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        If x Is Nothing Then Exit Sub
+        If browser Is Nothing Then Exit Sub
         Me.Hide()
-        frm.dockTab(x.Tag, Me, 0)
+        frm.dockTab(browser.Tag, Me, 0)
         Timer1.Enabled = False
         Me.Close()
     End Sub

@@ -74,7 +74,7 @@ Public Class FormWebsiteBlocker_add
 
                 com.CommandText = "UPDATE WebsiteBlocker SET block_url=?, block_reason=?, usergroup=" & ComboBox2.SelectedIndex & ", last_modified=now(), last_user=" & uid & " WHERE id = " & rid
             End If
-        ElseIf language = Mylang.Malay Then
+        ElseIf language = Mylang.Arabic Then
             If new_rec Then
                 If TextBox3.Text.Trim = "" Then
                     MsgBox("!الرجاء قم بادخال موقع الويب الالكتروني لكي يتم حظره", MsgBoxStyle.Exclamation, "أسم موقع الويب الالكتروني مطلوب")
@@ -106,7 +106,7 @@ Public Class FormWebsiteBlocker_add
 
                 com.CommandText = "UPDATE WebsiteBlocker SET block_url=?, block_reason=?, usergroup=" & ComboBox2.SelectedIndex & ", last_modified=now(), last_user=" & uid & " WHERE id = " & rid
             End If
-        ElseIf language = Mylang.Tamil Then
+        ElseIf language = Mylang.Malay Then
             If new_rec Then
                 If TextBox3.Text.Trim = "" Then
                     MsgBox("Sila Sediakan Sebahagian Nama URL!", MsgBoxStyle.Exclamation, "Nama URL diperlukan")
@@ -160,7 +160,7 @@ Public Class FormWebsiteBlocker_add
             Label6.Text = "User Group"
             Button1.Text = "Save"
             Button2.Text = "Cancel"
-        ElseIf language = Mylang.Malay Then
+        ElseIf language = Mylang.Arabic Then
             Me.Text = "محرر حظر مواقع الويب"
             Label2.Text = "موقع الويب"
             Label3.Text = "سبب الحظر"
@@ -174,7 +174,7 @@ Public Class FormWebsiteBlocker_add
             Label6.Text = "用户群"
             Button1.Text = "保存"
             Button2.Text = "取消"
-        ElseIf language = Mylang.Tamil Then
+        ElseIf language = Mylang.Malay Then
             Me.Text = "Alat Sekat Laman Web"
             Label2.Text = "Sebahagian URL"
             Label3.Text = "Sebab Sekat"

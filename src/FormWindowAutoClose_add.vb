@@ -34,7 +34,7 @@ Public Class FormWindowAutoClose_add
         reader.Close()
     End Sub
 
-    Private Sub FormProgramBlocker_add_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormWindowAutoClose_add_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' A new rule starts on group 0, "0 - All".
         If ComboBox2.SelectedIndex = -1 Then ComboBox2.SelectedIndex = 0
     End Sub
