@@ -17,7 +17,7 @@ Module Common
     Public language As Integer
 
     ''' <summary>
-    ''' The values of language under the names FormWebsiteBlocker_add compares it with.
+    ''' The values of language by name.
     ''' </summary>
     Public Enum Mylang
         Eng

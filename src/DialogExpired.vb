@@ -62,13 +62,13 @@ Public Class DialogExpired
     Private Sub DialogExpired_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         'checking
-        If language = 0 Then
+        If language = Mylang.Eng Then
             Me.Label1.Text = "CalbeNex membership is expired. Please click relevant buttons below to proceed."
-        ElseIf language = 1 Then
+        ElseIf language = Mylang.Arabic Then
             Me.Label1.Text = "انتهت مدة صلاحية المتصفح، الرجاء انقر فوق أحد الازرار أدناه للمتابعة"
-        ElseIf language = 2 Then
+        ElseIf language = Mylang.Chinese Then
             Me.Label1.Text = "CalbeNex 会员已过期。请点击下面相关的按钮进行。"
-        ElseIf language = 3 Then
+        ElseIf language = Mylang.Malay Then
             Me.Label1.Text = "Keahlian CalbeNex Telah berakhir. Sila tekan butang yang berkenaan dibawa untuk maju."
         End If
 
@@ -94,49 +94,49 @@ Public Class DialogExpired
     ''' event once more, which assigns the same value and stops.
     ''' </summary>
     Private Sub Button1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.TextChanged
-        If language = 0 Then
+        If language = Mylang.Eng Then
             Me.Button1.Text = "Buy Now"
-        ElseIf language = 1 Then
+        ElseIf language = Mylang.Arabic Then
             Me.Button1.Text = "قم بالشراء الان"
-        ElseIf language = 2 Then
+        ElseIf language = Mylang.Chinese Then
             Me.Button1.Text = "即刻订购"
-        ElseIf language = 3 Then
+        ElseIf language = Mylang.Malay Then
             Me.Button1.Text = "Beli Sekarang"
         End If
     End Sub
 
     Private Sub Button2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.TextChanged
-        If language = 0 Then
+        If language = Mylang.Eng Then
             Me.Button2.Text = "Register Now"
-        ElseIf language = 1 Then
+        ElseIf language = Mylang.Arabic Then
             Me.Button2.Text = "قم بالتسجيل الان"
-        ElseIf language = 2 Then
+        ElseIf language = Mylang.Chinese Then
             Me.Button2.Text = "即刻注册"
-        ElseIf language = 3 Then
+        ElseIf language = Mylang.Malay Then
             Me.Button2.Text = "Daftar Sekarang"
         End If
     End Sub
 
     Private Sub Button3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.TextChanged
-        If language = 0 Then
+        If language = Mylang.Eng Then
             Me.Button3.Text = "Renew Now"
-        ElseIf language = 1 Then
+        ElseIf language = Mylang.Arabic Then
             Me.Button3.Text = "قم بالتجديد الان"
-        ElseIf language = 2 Then
+        ElseIf language = Mylang.Chinese Then
             Me.Button3.Text = "即刻更新"
-        ElseIf language = 3 Then
+        ElseIf language = Mylang.Malay Then
             Me.Button3.Text = "Membahrui Sekarang"
         End If
     End Sub
 
     Private Sub Cancel_Button_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.TextChanged
-        If language = 0 Then
+        If language = Mylang.Eng Then
             Me.Cancel_Button.Text = "Continue"
-        ElseIf language = 1 Then
+        ElseIf language = Mylang.Arabic Then
             Me.Cancel_Button.Text = "أستمرار"
-        ElseIf language = 2 Then
+        ElseIf language = Mylang.Chinese Then
             Me.Cancel_Button.Text = "继续"
-        ElseIf language = 3 Then
+        ElseIf language = Mylang.Malay Then
             Me.Cancel_Button.Text = "Teruskan"
         End If
     End Sub

@@ -7,17 +7,17 @@ Public Class DialogTrialOver
 
     Private Sub DialogTrialOver_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
-        If language = 0 Then
+        If language = Mylang.Eng Then
             ' For example, daysLeft = 5 gives "The trial will over in 5 days!".
             Me.Label1.Text = "The trial will over in " & daysLeft & " days!"
             ' 1 marks the dialog as shown. Every button later sets 2.
             trialToClose = 1
-        ElseIf language = 1 Then
+        ElseIf language = Mylang.Arabic Then
             Me.Label1.Text = "المدة التجريبية للمتصفح سوف تنتهي خلال" & daysLeft & " يوما"
-        ElseIf language = 2 Then
+        ElseIf language = Mylang.Chinese Then
             Me.Label1.Text = "试用版本将会在" & daysLeft & " 天后中止!"
             trialToClose = 1
-        ElseIf language = 3 Then
+        ElseIf language = Mylang.Malay Then
             Me.Label1.Text = "Percubaan CalbeNex akan berakhir dalam masa " & daysLeft & " hari!"
             trialToClose = 1
         End If
@@ -58,37 +58,37 @@ Public Class DialogTrialOver
     ''' built.
     ''' </summary>
     Private Sub Button1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.TextChanged
-        If language = 0 Then
+        If language = Mylang.Eng Then
             Me.Button1.Text = "Buy Now"
-        ElseIf language = 1 Then
+        ElseIf language = Mylang.Arabic Then
             Me.Button1.Text = "قم بالشراء الان"
-        ElseIf language = 2 Then
+        ElseIf language = Mylang.Chinese Then
             Me.Button1.Text = "即刻订购"
-        ElseIf language = 3 Then
+        ElseIf language = Mylang.Malay Then
             Me.Button1.Text = "Beli Sekarang"
         End If
     End Sub
 
     Private Sub Button2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.TextChanged
-        If language = 0 Then
+        If language = Mylang.Eng Then
             Me.Button2.Text = "Activate Now"
-        ElseIf language = 1 Then
+        ElseIf language = Mylang.Arabic Then
             Me.Button2.Text = "قم بالتفعيل الان"
-        ElseIf language = 2 Then
+        ElseIf language = Mylang.Chinese Then
             Me.Button2.Text = "即刻启动"
-        ElseIf language = 3 Then
+        ElseIf language = Mylang.Malay Then
             Me.Button2.Text = "Aktifkan Sekarang"
         End If
     End Sub
 
     Private Sub Button3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.TextChanged
-        If language = 0 Then
+        If language = Mylang.Eng Then
             Me.Button3.Text = "Continue Free Trial"
-        ElseIf language = 1 Then
+        ElseIf language = Mylang.Arabic Then
             Me.Button3.Text = "ألاستمرار بأستخدام النسخة التجريبية"
-        ElseIf language = 2 Then
+        ElseIf language = Mylang.Chinese Then
             Me.Button3.Text = "继续试用版本"
-        ElseIf language = 3 Then
+        ElseIf language = Mylang.Malay Then
             Me.Button3.Text = "Teruskan Bercuba"
         End If
     End Sub

@@ -64,7 +64,7 @@ Public Class FormBookmark_add
 
     ' The four language branches run the same checks and SQL and differ only in message text, so a
     ' change to one must be made in all four.
-    If language = 0 Then
+    If language = Mylang.Eng Then
       If new_rec = 1 Then
         'new record insert
 
@@ -125,7 +125,7 @@ Public Class FormBookmark_add
         End If
 
       End If
-    ElseIf language = 1 Then
+    ElseIf language = Mylang.Arabic Then
       'Arabic
       If new_rec = 1 Then
         'new record insert
@@ -186,7 +186,7 @@ Public Class FormBookmark_add
 
       End If
 
-    ElseIf language = 2 Then
+    ElseIf language = Mylang.Chinese Then
       'Chinese
       If new_rec = 1 Then
         'new record insert
@@ -245,7 +245,7 @@ Public Class FormBookmark_add
         End If
 
       End If
-    ElseIf language = 3 Then
+    ElseIf language = Mylang.Malay Then
       'Malay
       If new_rec = 1 Then
         'new record insert
@@ -334,7 +334,7 @@ Public Class FormBookmark_add
   Private Sub FormBookmark_add_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
     'translation
 
-    If language = 0 Then
+    If language = Mylang.Eng Then
       Me.Text = "Bookmark"
       Label1.Text = "Folder"
       Label2.Text = "Bookmark Name"
@@ -342,7 +342,7 @@ Public Class FormBookmark_add
       Button3.Text = "Open URL"
       Button1.Text = "Save"
       Button2.Text = "Cancel"
-    ElseIf language = 1 Then
+    ElseIf language = Mylang.Arabic Then
       'arabic
       Me.Text = "الاشارة المرجعية"
       Label1.Text = "المجلد"
@@ -351,7 +351,7 @@ Public Class FormBookmark_add
       Button3.Text = "تصفح الموقع الالكتروني"
       Button1.Text = "حفظ"
       Button2.Text = "الغاء"
-    ElseIf language = 2 Then
+    ElseIf language = Mylang.Chinese Then
       'chinese
       Me.Text = "书签"
       Label1.Text = "文件夹"
@@ -360,7 +360,7 @@ Public Class FormBookmark_add
       Button3.Text = "打开网址"
       Button1.Text = "保存"
       Button2.Text = "取消"
-    ElseIf language = 3 Then
+    ElseIf language = Mylang.Malay Then
       'Malay
       Me.Text = "Kegemaran"
       Label1.Text = "Folder"

@@ -52,7 +52,7 @@ Public Class FormProgramBlocker_add
     ''' The four language branches build the same SQL and differ only in the message text.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        If language = 0 Then
+        If language = Mylang.Eng Then
             If new_rec Then
                 If Me.TextBox3.Text.Trim = "" Then
                     MsgBox("Please provide Application Name!", MsgBoxStyle.Exclamation, "Application Name Required")
@@ -69,7 +69,7 @@ Public Class FormProgramBlocker_add
                 End If
                 com.CommandText = "UPDATE ProgramBlocker SET block_exe=?, block_reason=?, usergroup=" & ComboBox2.SelectedIndex & ", last_modified=Now(), last_user=" & uid & " WHERE id = " & rid
             End If
-        ElseIf language = 1 Then
+        ElseIf language = Mylang.Arabic Then
             If new_rec Then
                 If Me.TextBox3.Text.Trim = "" Then
                     MsgBox("!الرجاء قم بادخال أسم التطبيق", MsgBoxStyle.Exclamation, "أسم التطبيق مطلوب")
@@ -84,7 +84,7 @@ Public Class FormProgramBlocker_add
                 End If
                 com.CommandText = "UPDATE ProgramBlocker SET block_exe=?, block_reason=?, usergroup=" & ComboBox2.SelectedIndex & ", last_modified=Now(), last_user=" & uid & " WHERE id = " & rid
             End If
-        ElseIf language = 2 Then
+        ElseIf language = Mylang.Chinese Then
             If new_rec Then
                 If Me.TextBox3.Text.Trim = "" Then
                     MsgBox("请提供应用程序名称!", MsgBoxStyle.Exclamation, "程序名称")
@@ -99,7 +99,7 @@ Public Class FormProgramBlocker_add
                 End If
                 com.CommandText = "UPDATE ProgramBlocker SET block_exe=?, block_reason=?, usergroup=" & ComboBox2.SelectedIndex & ", last_modified=Now(), last_user=" & uid & " WHERE id = " & rid
             End If
-        ElseIf language = 3 Then
+        ElseIf language = Mylang.Malay Then
             If new_rec Then
                 If Me.TextBox3.Text.Trim = "" Then
                     MsgBox("Sila Sediakn Name Aplikasi!", MsgBoxStyle.Exclamation, "Nama Aplikasi diperlukan")
@@ -162,28 +162,28 @@ Public Class FormProgramBlocker_add
     ''' the front; a value outside 0 to 3 keeps the previous text.
     ''' </summary>
     Private Sub FormProgramBlocker_add_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-        If language = 0 Then
+        If language = Mylang.Eng Then
             Me.Text = "Program Blocker Editor"
             Label2.Text = "Block Executable (*.exe)"
             Label3.Text = "Block Reason"
             Label6.Text = "User Group"
             Button1.Text = "Save"
             Button2.Text = "Cancel"
-        ElseIf language = 1 Then
+        ElseIf language = Mylang.Arabic Then
             Me.Text = "محرر حظر البرامج"
             Label2.Text = "(*.exe)حظر البرامج القابلة للتنفيذ"
             Label3.Text = "سبب الحظر"
             Label6.Text = "مجموعة المستخدم"
             Button1.Text = "حفظ"
             Button2.Text = "الغاء"
-        ElseIf language = 2 Then
+        ElseIf language = Mylang.Chinese Then
             Me.Text = "程式阻挡"
             Label2.Text = "阻挡程式 (*.exe)"
             Label3.Text = "阻挡理由"
             Label6.Text = "用户群"
             Button1.Text = "保存"
             Button2.Text = "取消"
-        ElseIf language = 3 Then
+        ElseIf language = Mylang.Malay Then
             Me.Text = "Alat Sekat Program"
             Label2.Text = "Sekat Program (*.exe)"
             Label3.Text = "Sebab Sekat"

@@ -57,7 +57,7 @@ Public Class FormUser_add
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        If language = 0 Then
+        If language = Mylang.Eng Then
             If new_rec Then
                 If TextBox1.Text = "" Or TextBox2.Text = "" Then
                     MsgBox("Username/Password is required!", MsgBoxStyle.Exclamation, "Name/Password Required")
@@ -74,7 +74,7 @@ Public Class FormUser_add
                 com.CommandText = "UPDATE User SET username=?, password=?, usergroup=" & ComboBox2.SelectedIndex & ", last_modified=now(), last_user=" & uid & ", cansurf='" & yesno(CheckBox1.Checked) & "', umi_par='" & yesno(chk_umi_par.Checked) & "', umi_sec='" & yesno(chk_umi_sec.Checked) & "', umi_pri='" & yesno(chk_umi_pri.Checked) & "', umi_pre='" & yesno(chk_umi_pre.Checked) & "', umi_google='" & yesno(chk_umi_google.Checked) & "', umi_email='" & yesno(chk_umi_email.Checked) & "' WHERE id = " & rid
             End If
 
-        ElseIf language = 1 Then
+        ElseIf language = Mylang.Arabic Then
             If new_rec Then
                 If TextBox1.Text = "" Or TextBox2.Text = "" Then
                     MsgBox("!الرجاء قم بادخال أسم المستخدم و كلمة المرور", MsgBoxStyle.Exclamation, "الاسم وكلمة المرور مطلوبة")
@@ -92,7 +92,7 @@ Public Class FormUser_add
                 com.CommandText = "UPDATE User SET username=?, password=?, usergroup=" & ComboBox2.SelectedIndex & ", last_modified=now(), last_user=" & uid & ", cansurf='" & yesno(CheckBox1.Checked) & "', umi_par='" & yesno(chk_umi_par.Checked) & "', umi_sec='" & yesno(chk_umi_sec.Checked) & "', umi_pri='" & yesno(chk_umi_pri.Checked) & "', umi_pre='" & yesno(chk_umi_pre.Checked) & "', umi_google='" & yesno(chk_umi_google.Checked) & "', umi_email='" & yesno(chk_umi_email.Checked) & "' WHERE id = " & rid
             End If
 
-        ElseIf language = 2 Then
+        ElseIf language = Mylang.Chinese Then
             If new_rec Then
                 If TextBox1.Text = "" Or TextBox2.Text = "" Then
                     MsgBox("请输入用户名或密码!", MsgBoxStyle.Exclamation, "警告")
@@ -108,7 +108,7 @@ Public Class FormUser_add
 
                 com.CommandText = "UPDATE User SET username=?, password=?, usergroup=" & ComboBox2.SelectedIndex & ", last_modified=now(), last_user=" & uid & ", cansurf='" & yesno(CheckBox1.Checked) & "', umi_par='" & yesno(chk_umi_par.Checked) & "', umi_sec='" & yesno(chk_umi_sec.Checked) & "', umi_pri='" & yesno(chk_umi_pri.Checked) & "', umi_pre='" & yesno(chk_umi_pre.Checked) & "', umi_google='" & yesno(chk_umi_google.Checked) & "', umi_email='" & yesno(chk_umi_email.Checked) & "' WHERE id = " & rid
             End If
-        ElseIf language = 3 Then
+        ElseIf language = Mylang.Malay Then
             If new_rec Then
                 If TextBox1.Text = "" Or TextBox2.Text = "" Then
                     MsgBox("Sila sediakan Nama/Kata laluan Pengguna!", MsgBoxStyle.Exclamation, "Nama/Kata laluan diperlukan")
@@ -148,7 +148,7 @@ Public Class FormUser_add
     End Sub
 
     Private Sub FormUser_add_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-        If language = 0 Then
+        If language = Mylang.Eng Then
             Me.Text = "Add User"
             Label1.Text = "Username"
             Label2.Text = "Password"
@@ -166,7 +166,7 @@ Public Class FormUser_add
 
             chk_umi_google.Text = "Google Search"
             chk_umi_email.Text = "Email Access"
-        ElseIf language = 1 Then
+        ElseIf language = Mylang.Arabic Then
             Me.Text = "أضافة مستخدم"
             Label1.Text = "اسم المستخدم"
             Label2.Text = "كلمة المرور"
@@ -184,7 +184,7 @@ Public Class FormUser_add
 
             chk_umi_google.Text = "Google محرك البحث"
             chk_umi_email.Text = "الوصول الى البريد الالكتروني"
-        ElseIf language = 2 Then
+        ElseIf language = Mylang.Chinese Then
             Me.Text = "添加用户"
             Label1.Text = "用户名称"
             Label2.Text = "密码"
@@ -202,7 +202,7 @@ Public Class FormUser_add
 
             chk_umi_google.Text = "允许应用谷歌搜索"
             chk_umi_email.Text = "允许应用电子邮件"
-        ElseIf language = 3 Then
+        ElseIf language = Mylang.Malay Then
             Me.Text = "Tambah Pengguna"
             Label1.Text = "Nama Pengguna"
             Label2.Text = "Kata Laluan"

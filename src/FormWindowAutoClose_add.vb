@@ -46,7 +46,7 @@ Public Class FormWindowAutoClose_add
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' language 0 to 3 picks English, Arabic, Chinese or Malay for the message; the SQL is the
         ' same in each branch.
-        If language = 0 Then
+        If language = Mylang.Eng Then
             ' A nonzero new_rec inserts a new row; zero updates the row loaded by loaddata.
             If new_rec Then
                 If TextBox3.Text.Trim = "" Then
@@ -67,7 +67,7 @@ Public Class FormWindowAutoClose_add
                 ' rid is the id given to loaddata, so this updates only that rule.
                 com.CommandText = "UPDATE windowAutoClose SET block_window=?, block_reason=?, usergroup=" & ComboBox2.SelectedIndex & ", last_modified=Now(), last_user=" & uid & " WHERE id = " & rid
             End If
-        ElseIf language = 1 Then
+        ElseIf language = Mylang.Arabic Then
             If new_rec Then
                 If TextBox3.Text.Trim = "" Then
                     MsgBox("!الرجاء قم بادخال أسم اطار التطبيق لكي يتم حظره", vbOKOnly + vbExclamation, "أسم اطار التطبيق مطلوب")
@@ -84,7 +84,7 @@ Public Class FormWindowAutoClose_add
 
                 com.CommandText = "UPDATE windowAutoClose SET block_window=?, block_reason=?, usergroup=" & ComboBox2.SelectedIndex & ", last_modified=Now(), last_user=" & uid & " WHERE id = " & rid
             End If
-        ElseIf language = 2 Then
+        ElseIf language = Mylang.Chinese Then
             If new_rec Then
                 If TextBox3.Text.Trim = "" Then
                     MsgBox("请提供阻挡视窗应用程序名称!", vbOKOnly + vbExclamation, "视窗应用程序名称")
@@ -101,7 +101,7 @@ Public Class FormWindowAutoClose_add
 
                 com.CommandText = "UPDATE windowAutoClose SET block_window=?, block_reason=?, usergroup=" & ComboBox2.SelectedIndex & ", last_modified=Now(), last_user=" & uid & " WHERE id = " & rid
             End If
-        ElseIf language = 3 Then
+        ElseIf language = Mylang.Malay Then
             If new_rec Then
                 If TextBox3.Text.Trim = "" Then
                     MsgBox("Sila Sediakan Nama Aplikasi Window Yang Akan Disekat!", vbOKOnly + vbExclamation, "Nama Aplikasi Window diperlukan")
@@ -148,28 +148,28 @@ Public Class FormWindowAutoClose_add
     Private Sub FormWindowAutoClose_add_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' Runs on every activation, so it overwrites the designer captions with the current
         ' language.
-        If language = 0 Then
+        If language = Mylang.Eng Then
             Me.Text = "Window Application Blocker Editor"
             Label2.Text = "Windows Application Name to be Blocked"
             Label3.Text = "Blocked Reason"
             Label6.Text = "User Group"
             Button1.Text = "Save"
             Button2.Text = "Cancel"
-        ElseIf language = 1 Then
+        ElseIf language = Mylang.Arabic Then
             Me.Text = "محرر غلق اطارات التطبيقات"
             Label2.Text = "أسم اطار التطبيق لكي يتم حظره"
             Label3.Text = "سبب الحظر"
             Label6.Text = "مجموعة المستخدم"
             Button1.Text = "حفظ"
             Button2.Text = "الغاء"
-        ElseIf language = 2 Then
+        ElseIf language = Mylang.Chinese Then
             Me.Text = "阻挡视窗应用"
             Label2.Text = "阻挡视窗应用程序名单"
             Label3.Text = "阻挡原因"
             Label6.Text = "用户群"
             Button1.Text = "保存"
             Button2.Text = "取消"
-        ElseIf language = 3 Then
+        ElseIf language = Mylang.Malay Then
             Me.Text = "Alat Sekat Aplikasi Window"
             Label2.Text = "Nama Aplikasi Window Yang Akan Disekat"
             Label3.Text = "Alasan Penutupan"
