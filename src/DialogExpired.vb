@@ -29,15 +29,15 @@ Public Class DialogExpired
     End Sub
 
     Public Sub registerNow()
-        Dim intServer As Byte = getServer()
+        Dim server As Byte = getServer()
 
-        If intServer = 1 Then
+        If server = 1 Then
             'do b4 asp
             FormBrowser.addTab("http://www.vendor-site.example/98JHUHST66YHBDLANSN2U/virtual_library/z_renewal.asp?cdkey=" & getCDKey() & "&hashcode=" & getCDHash(), 0, 0)
-        ElseIf intServer = 2 Then
+        ElseIf server = 2 Then
             'do b4 IP
             FormBrowser.addTab("http://203.0.113.10/98JHUHST66YHBDLANSN2U/virtual_library/z_renewal.asp?cdkey=" & getCDKey() & "&hashcode=" & getCDHash(), 0, 0)
-        ElseIf intServer = 3 Then
+        ElseIf server = 3 Then
             FormBrowser.addTab("http://www.partner-site.example/98JHUHST66YHBDLANSN2U/virtual_library/z_renewal.asp?cdkey=" & getCDKey() & "&hashcode=" & getCDHash(), 0, 0)
         End If
 

@@ -1,4 +1,3 @@
-Imports System.Data.OleDb
 Imports System.Data.Odbc
 
 Public Class FormWebsiteBlocker_add
