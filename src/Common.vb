@@ -12,7 +12,7 @@ Module Common
     Public com As OdbcCommand
 
     ''' <summary>
-    ''' 0 English, 1 Arabic, 2 Chinese, 3 Malay.
+    ''' The language the forms show, one of the Mylang values.
     ''' </summary>
     Public language As Integer
 

@@ -53,7 +53,8 @@ Module Ui
     ''' <summary>
     ''' Once a form of type T (with this title, if given) other than the main window is shown and
     ''' active, acts on it as a user would. A form that the window manager leaves without focus, as
-    ''' it does one shown again, is acted on after a second. The timer ticks inside the modal loop that shows the form.
+    ''' it does one shown again, is acted on after a second. The timer ticks inside the modal loop
+    ''' that shows the form.
     ''' </summary>
     Sub OnActive(Of T As Form)(ByVal act As Action(Of T), Optional ByVal title As String = Nothing)
         Dim timer As New Timer With {.Interval = 100}
